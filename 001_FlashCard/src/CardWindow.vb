@@ -1,0 +1,54 @@
+Public Class CardWindow
+    Dim curIndex As Integer = 0
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Background.Visible = True
+        ' Relative image paths are resolved against the current directory, so it is set to the
+        ' card set's folder first.
+        My.Computer.FileSystem.CurrentDirectory = My.Computer.FileSystem.GetParentPath(CurCardSet.path)
+        ' Assumes Playlist holds at least one card; an empty list fails here.
+        questionLbl.Text = Playlist(curIndex).question
+        If Playlist(curIndex).imagePath <> "" Then
+            imgBox.ImageLocation = Playlist(curIndex).imagePath
+            imgBox.Visible = True
+            Me.Size = Me.MaximumSize
+        Else
+            imgBox.Visible = False
+            Me.Size = New System.Drawing.Size(Me.Width, Me.Height - imgBox.Height)
+
+        End If
+    End Sub
+
+    Private Sub Button1_Click( _
+     ByVal sender As System.Object, ByVal e As System.EventArgs) _
+     Handles Button1.Click
+
+        ' Exact, case-sensitive comparison, so extra spaces or line breaks count as wrong.
+        If answerBox.Text = Playlist(curIndex).answer Then
+            curIndex += 1
+            ' Reaching Count means the last card was answered.
+            If curIndex = Playlist.Count Then
+                Playlist.Clear()
+                Background.Close()
+                If Main.Visible And Main.WindowState = FormWindowState.Minimized Then
+                    Main.WindowState = FormWindowState.Normal
+                    Main.Show()
+                End If
+                Me.Close()
+            Else
+                questionLbl.Text = Playlist(curIndex).question
+                If Playlist(curIndex).imagePath <> "" Then
+                    imgBox.ImageLocation = Playlist(curIndex).imagePath
+                    imgBox.Visible = True
+                    Me.Size = Me.MaximumSize
+                Else
+                    imgBox.Visible = False
+                    Me.Size = New System.Drawing.Size(Me.Width, Me.Height - imgBox.Height)
+                End If
+                answerBox.Text = ""
+            End If
+        Else
+            MsgBox("Wrong answer.", MsgBoxStyle.Critical)
+        End If
+    End Sub
+End Class

@@ -1,0 +1,79 @@
+Public Class S2
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        S1.Show()
+        Me.Close()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        S3.Show()
+        Me.Close()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ' Disagree closes this form without showing another step.
+        Me.Close()
+    End Sub
+
+    Private Sub S2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        setTheme(Me, PictureBox1, Panel1, Me)
+        For Each b As info In eulaLang
+            Select Case b.name
+                Case "title"
+                    ' The "%NAME% Setup - " prefix is kept here so textRep below still sees it.
+                    Me.Text = "%NAME% Setup - " + b.value
+                    Me.Label5.Text = b.value
+                Case "intro"
+                    Me.Label1.Text = b.value
+                Case "info"
+                    Me.Label2.Text = b.value
+                Case "agree"
+                    Me.Button1.Text = b.value
+                Case "disagree"
+                    Me.Button2.Text = b.value
+            End Select
+        Next
+        For Each b As info In commonLang
+            Select Case b.name
+                Case "back"
+                    Me.Button3.Text = b.value
+            End Select
+        Next
+        ' This runs after both translation loops, so translated values and untranslated designer
+        ' defaults both pass through textRep.
+        Me.Text = textRep(Me.Text)
+        Me.Label5.Text = textRep(Me.Label5.Text)
+        Me.Label1.Text = textRep(Me.Label1.Text)
+        Me.Label2.Text = textRep(Me.Label2.Text)
+        Me.Button3.Text = textRep(Me.Button3.Text)
+        Me.Button1.Text = textRep(Me.Button1.Text)
+        Me.Button2.Text = textRep(Me.Button2.Text)
+        ' Each "eula" entry reloads the viewer, so the last one wins.
+        For Each inf As info In infoTable
+            Select Case inf.name
+                Case "eula"
+                    ' The extension match is case-sensitive, so ".RTF", ".htm" or any other
+                    ' extension matches no case and neither viewer is hidden.
+                    Select Case System.IO.Path.GetExtension(inf.value)
+                        Case ".rtf"
+                            Me.RichTextBox1.LoadFile(inf.value)
+                            Me.RichTextBox1.Show()
+                            Me.WebBrowser1.Hide()
+                        Case ".txt"
+                            Dim FILE_NAME As String = inf.value
+                            Dim File_Reader As New System.IO.StreamReader(FILE_NAME, System.Text.Encoding.UTF7)
+                            Me.RichTextBox1.Text = File_Reader.ReadToEnd()
+                            File_Reader.Close()
+                            Me.RichTextBox1.Show()
+                            Me.WebBrowser1.Hide()
+                        Case ".html"
+                            ' The value is appended to the current directory, so it must be a
+                            ' relative path.
+                            Me.WebBrowser1.Url = New System.Uri(My.Computer.FileSystem.CurrentDirectory & "\" & inf.value)
+                            Me.WebBrowser1.Show()
+                            Me.RichTextBox1.Hide()
+                    End Select
+            End Select
+        Next
+    End Sub
+End Class
