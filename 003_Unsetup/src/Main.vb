@@ -197,9 +197,9 @@ Public Class Main
                             Dim fileName As String = Path.GetFileName(filePath)
                             log &= dateStr() & "Removing App Paths entry for " & fileName & vbCrLf
                             Dim exePath As String = filePath
-                            My.Computer.Registry.LocalMachine.OpenSubKey("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" & fileName, True).DeleteValue("", False)
-                            My.Computer.Registry.LocalMachine.OpenSubKey("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\", True).DeleteSubKey(fileName, False)
-                            BackgroundWorker1.ReportProgress(((10 / My.Computer.FileSystem.GetFiles(shDirStr, FileIO.SearchOption.SearchAllSubDirectories, "*.exe").Count * x) + 80), progText)
+                            My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\" & fileName, True).DeleteValue("", False)
+                            My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\", True).DeleteSubKey(fileName, False)
+                            BackgroundWorker1.ReportProgress(((10 / My.Computer.FileSystem.GetFiles(sDirStr, FileIO.SearchOption.SearchAllSubDirectories, "*.exe").Count * x) + 80), progText)
                             log &= dateStr() & "App Paths entry for " & fileName & " removed" & vbCrLf
                         End If
                     Next
@@ -215,9 +215,9 @@ Public Class Main
                         Dim fileName As String = Path.GetFileName(file)
                         log &= dateStr() & "Removing App Paths entry for " & fileName & vbCrLf
                         Dim exePath As String = file
-                        My.Computer.Registry.LocalMachine.OpenSubKey("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" & fileName, True).DeleteValue("", False)
-                        My.Computer.Registry.LocalMachine.OpenSubKey("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\", True).DeleteSubKey(fileName, False)
-                        BackgroundWorker1.ReportProgress(((10 / My.Computer.FileSystem.GetFiles(shDirStr, FileIO.SearchOption.SearchAllSubDirectories, "*.exe").Count * x) + 80), progText)
+                        My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\" & fileName, True).DeleteValue("", False)
+                        My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\", True).DeleteSubKey(fileName, False)
+                        BackgroundWorker1.ReportProgress(((10 / My.Computer.FileSystem.GetFiles(sDirStr, FileIO.SearchOption.SearchAllSubDirectories, "*.exe").Count * x) + 80), progText)
                         log &= dateStr() & "App Paths entry for " & fileName & " removed" & vbCrLf
                     Next
                 Catch ex As System.IO.DirectoryNotFoundException
