@@ -29,6 +29,8 @@ Public Class CardWindow
             ' Reaching Count means the last card was answered.
             If curIndex = Playlist.Count Then
                 Playlist.Clear()
+                ' Mono ignores Close on a disabled form, so the backdrop is enabled first.
+                Background.Enabled = True
                 Background.Close()
                 If Main.Visible And Main.WindowState = FormWindowState.Minimized Then
                     Main.WindowState = FormWindowState.Normal
