@@ -31,6 +31,10 @@ Public Class S1
                     dbgBln = True
                 Case "/p", "/path", "-p", "--path"
                     path = True
+                Case "/q", "/quiet", "-q", "--quiet"
+                    noiseLvl = 0
+                Case "/s", "/silent", "-s", "--silent"
+                    noiseLvl = -1
                 Case Else
                     If path Then
                         If Not (parameter.StartsWith("/") Or parameter.StartsWith("-")) Then instLoc = parameter
@@ -233,6 +237,13 @@ Public Class S1
             End If
         Loop
         bigSR.Close()
+        ' The language file and the music are named in the information block.
+        For Each entry As info In infoTable
+            Select Case entry.name
+                Case "language" : langPath = entry.value
+                Case "music" : musicStr = entry.value
+            End Select
+        Next
         infoLang.Clear()
         commonLang.Clear()
         aboutLang.Clear()
@@ -333,10 +344,10 @@ Public Class S1
                 Dim version As String = ""
                 For Each entry As info In infoTable
                     Select Case entry.name
-                        ' A missing key or value makes GetValue return Nothing, which compares
+                        ' A missing key or value makes regValue return Nothing, which compares
                         ' equal to "". The last "name" entry wins, and with none the product
                         ' counts as not installed.
-                        Case "name" : version = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Uninstall\" & entry.value, "DisplayVersion", Nothing))
+                        Case "name" : version = CStr(regValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Uninstall\" & entry.value, "DisplayVersion"))
                     End Select
                 Next
                 If version = "" Then

@@ -1,5 +1,8 @@
 Public Class S4b
     Public regDir As Object = "HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Uninstall\"
+    ' The uninstaller's process. Mono names a program that Shell starts after its runtime, not after
+    ' the uninstaller, so the wait below also watches this process.
+    Dim uninstaller As Integer
 
     Private Sub S4b_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         setTheme(Me, PictureBox1, Panel1, Me)
@@ -41,13 +44,13 @@ Public Class S4b
         Next
 
         Try
-            My.Computer.FileSystem.CurrentDirectory = System.IO.Path.GetDirectoryName(My.Computer.Registry.GetValue(regDir, "UninstallString", Nothing))
+            My.Computer.FileSystem.CurrentDirectory = System.IO.Path.GetDirectoryName(regValue(regDir, "UninstallString"))
             ' A missing value also compares equal to "", so without a quiet command the plain one
             ' runs with " /q".
-            If My.Computer.Registry.GetValue(regDir, "QuietUninstallString", Nothing) = "" Then
-                Shell(My.Computer.Registry.GetValue(regDir, "UninstallString", Nothing) + " /q", checkTheVar)
+            If regValue(regDir, "QuietUninstallString") = "" Then
+                uninstaller = Shell(regValue(regDir, "UninstallString") + " /q", checkTheVar)
             Else
-                Shell(My.Computer.Registry.GetValue(regDir, "QuietUninstallString", Nothing), checkTheVar)
+                uninstaller = Shell(regValue(regDir, "QuietUninstallString"), checkTheVar)
             End If
 
         Catch ex As System.IO.FileNotFoundException
@@ -67,8 +70,8 @@ Public Class S4b
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Polls until no process named after the uninstaller executable remains, so the next
         ' screen waits for it to exit.
-        Dim MyProcessArray() As Process = System.Diagnostics.Process.GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(My.Computer.Registry.GetValue(regDir, "UninstallString", Nothing)))
-        If MyProcessArray.GetLength(0) = 0 Then
+        Dim MyProcessArray() As Process = System.Diagnostics.Process.GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(regValue(regDir, "UninstallString")))
+        If MyProcessArray.GetLength(0) = 0 And Not Process.GetProcesses().Any(Function(running) running.Id = uninstaller) Then
             If noiseLvl >= 1 Then
                 S4.Show()
             Else

@@ -144,7 +144,7 @@ Public Class S6
                     Dim sCop As file
                     sCop.source = sCopFil2
                     ' For example, <current dir>\files\bin\a.dll becomes <instLoc>\bin\a.dll.
-                    sCop.destination = sCopFil2.Replace(My.Computer.FileSystem.CurrentDirectory + "\files", instLoc)
+                    sCop.destination = sCopFil2.Replace(Path.Combine(My.Computer.FileSystem.CurrentDirectory, "files"), instLoc)
                     If My.Computer.FileSystem.DirectoryExists(Path.GetDirectoryName(sCop.destination)) = False Then My.Computer.FileSystem.CreateDirectory(Path.GetDirectoryName(sCop.destination))
                     Try
                         My.Computer.FileSystem.CopyFile(sCop.source, sCop.destination)
@@ -168,11 +168,11 @@ Public Class S6
                 sReg.valueName = textRep(sReg.valueName)
                 sReg.value = textRep(sReg.value)
                 ' The old value is read before SetValue so the log can record it. An existing
-                ' non-empty value is logged as "reg,change,key,name,new,old", and anything else as
+                ' non-empty value is logged as "reg,change,key,name,old,new", and anything else as
                 ' "reg,add,key,name,new". A missing key or value reads as Nothing, which compares
                 ' equal to "" and is logged as an add.
                 If Not My.Computer.Registry.GetValue(sReg.key, sReg.valueName, Nothing) = "" Then
-                    data = data + "reg,change," + sReg.key + "," + sReg.valueName + "," + sReg.value + "," + My.Computer.Registry.GetValue(sReg.key, sReg.valueName, Nothing) + vbNewLine
+                    data = data + "reg,change," + sReg.key + "," + sReg.valueName + "," + My.Computer.Registry.GetValue(sReg.key, sReg.valueName, Nothing) + "," + sReg.value + vbNewLine
                 Else
                     data = data + "reg,add," + sReg.key + "," + sReg.valueName + "," + sReg.value + vbNewLine
                 End If
@@ -286,7 +286,7 @@ Public Class S6
                         'data
                         Try
                             If Not My.Computer.Registry.GetValue(sReg2.key, sReg2.valueName, Nothing) = "" Then
-                                data = data + "reg,change," + sReg2.key + "," + sReg2.valueName + "," + sReg2.value + "," + My.Computer.Registry.GetValue(sReg2.key, sReg2.valueName, Nothing) + vbNewLine
+                                data = data + "reg,change," + sReg2.key + "," + sReg2.valueName + "," + My.Computer.Registry.GetValue(sReg2.key, sReg2.valueName, Nothing) + "," + sReg2.value + vbNewLine
                             Else
                                 data = data + "reg,add," + sReg2.key + "," + sReg2.valueName + "," + sReg2.value + vbNewLine
                             End If
