@@ -68,8 +68,8 @@ Public Class S4b
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        ' Polls until no process named after the uninstaller executable remains, so the next
-        ' screen waits for it to exit.
+        ' Polls until no process named after the uninstaller executable remains and the one
+        ' started above has ended, so the next screen waits for it to exit.
         Dim MyProcessArray() As Process = System.Diagnostics.Process.GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(regValue(regDir, "UninstallString")))
         If MyProcessArray.GetLength(0) = 0 And Not Process.GetProcesses().Any(Function(running) running.Id = uninstaller) Then
             If noiseLvl >= 1 Then
