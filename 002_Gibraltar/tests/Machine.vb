@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 ''' <summary>
 ''' Prepares this machine for setup once per test run: the Start Menu and Windows folders that setup
 ''' reads from the registry, the stand-ins first on PATH, and the test folder laid out as setup's own
@@ -16,20 +14,13 @@ Public NotInheritable Class Machine
         Dim root As String = NewFolder()
         Programs = Path.Combine(root, "Programs")
         WindowsRoot = Path.Combine(root, "Windows")
-        SetMachineValue("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Common Programs", Programs)
-        SetMachineValue("Software\Microsoft\Windows NT\CurrentVersion", "SystemRoot", WindowsRoot)
+        SetReg(LM & "Explorer\Shell Folders", "Common Programs", Programs)
+        SetReg("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows NT\CurrentVersion", "SystemRoot", WindowsRoot)
         Environment.SetEnvironmentVariable("PATH", Stubs & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         CopyFolder(SetupBuild, Here)
     End Sub
 
     Public Shared Sub Prepare()
-    End Sub
-
-    Private Shared Sub SetMachineValue(ByVal key As String, ByVal name As String, ByVal value As String)
-        Using regKey As RegistryKey = Registry.LocalMachine.CreateSubKey(key)
-            regKey.SetValue(name, value)
-            regKey.Flush()
-        End Using
     End Sub
 
     Private Shared Sub CopyFolder(ByVal source As String, ByVal target As String)
