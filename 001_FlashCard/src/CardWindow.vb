@@ -13,8 +13,8 @@ Public Class CardWindow
             imgBox.Visible = True
             Me.Size = Me.MaximumSize
         Else
-            imgBox.Visible = False
             Me.Size = New System.Drawing.Size(Me.Width, Me.Height - imgBox.Height)
+            imgBox.Visible = False
 
         End If
     End Sub
@@ -44,8 +44,8 @@ Public Class CardWindow
                     imgBox.Visible = True
                     Me.Size = Me.MaximumSize
                 Else
-                    imgBox.Visible = False
                     Me.Size = New System.Drawing.Size(Me.Width, Me.Height - imgBox.Height)
+                    imgBox.Visible = False
                 End If
                 answerBox.Text = ""
             End If

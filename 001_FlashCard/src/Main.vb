@@ -40,6 +40,8 @@ Public Class Main
     End Sub
    
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles setSelectBox.SelectedIndexChanged
+        ' Mono raises this with no set chosen when the chosen set is removed from the list.
+        If setSelectBox.SelectedIndex = -1 Then Exit Sub
         DeleteSetBtn.Enabled = True
         Dim setFileName As String
         Dim preFix As String

@@ -27,7 +27,10 @@ Public Class newCard
             Main.ListView1.Items.Add(item)
         Else
             CurCardSet.cardList(cardIndex) = card
-            Main.ListView1.Items(cardIndex) = item
+            ' The edited row takes the new texts and so stays selected.
+            For column As Integer = 0 To 2
+                Main.ListView1.Items(cardIndex).SubItems(column).Text = item.SubItems(column).Text
+            Next
         End If
         SaveSet(CurCardSet)
         Me.Close()

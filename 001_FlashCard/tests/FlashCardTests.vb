@@ -92,9 +92,13 @@ Public Class FlashCardTests
         OnUiThread(Sub()
                        Forms.Main.Show()
                        Forms.Main.setSelectBox.SelectedIndex = 1
-                       ' Under Mono, removing the chosen set from the list also chooses none, which says "File not found".
-                       WhenShown("MessageBoxForm", Sub(box) box.Close())
+                       Dim told As Boolean = False
+                       WhenShown("MessageBoxForm", Sub(box)
+                                                       told = True
+                                                       box.Close()
+                                                   End Sub)
                        Forms.Main.DeleteSetBtn.PerformClick()
+                       Assert.False(told)
                        Assert.False(IO.File.Exists(Path.Combine(ProgramPath, "Cards", "Beta.set")))
                        Assert.Equal({"Alpha"}, Forms.Main.setSelectBox.Items.Cast(Of String))
                        Assert.Equal({"A?||a"}, Rows())
@@ -136,6 +140,9 @@ Public Class FlashCardTests
                                             End Sub)
                        Forms.Main.EditQuestBtn.PerformClick()
                        Assert.Equal({"Capital of Germany?||Berlin", "Capital of France?||Paris"}, Rows())
+                       Forms.Main.TestQuestionBtn.PerformClick()
+                       Assert.Equal("Capital of Germany?", Forms.CardWindow.questionLbl.Text)
+                       Assert.Equal("Berlin", Playlist.Single().answer)
                    End Sub)
         Assert.Equal("Edit Card|Capital of Germany?|Bonn", shown)
         Assert.Contains("answer,Berlin", IO.File.ReadAllLines(file))
@@ -174,7 +181,7 @@ Public Class FlashCardTests
 
     <Fact>
     Public Sub PlayAsksEveryCardRefusesAWrongAnswerAndBringsMainBack()
-        WriteSet(Path.Combine(ProgramPath, "Capitals.set"), "Capitals", "Capital of Germany?||Berlin", "Capital of France?||Paris")
+        WriteSet(Path.Combine(ProgramPath, "Capitals.set"), "Capitals", "Capital of Germany?||Berlin", "Capital of France?||Paris", "Which country?|italy.png|Italy")
         OnUiThread(Sub()
                        Forms.Main.Show()
                        Forms.Main.playSetBtn.PerformClick()
@@ -189,10 +196,15 @@ Public Class FlashCardTests
                        card.Button1.PerformClick()
                        Assert.True(refused)
                        Assert.Equal("Capital of Germany?", card.questionLbl.Text)
+                       Dim textCardHeight As Integer = card.Height
                        card.answerBox.Text = "Berlin"
                        card.Button1.PerformClick()
                        Assert.Equal("Capital of France?", card.questionLbl.Text)
+                       Assert.Equal(textCardHeight, card.Height)
                        card.answerBox.Text = "Paris"
+                       card.Button1.PerformClick()
+                       Assert.True(card.answerBox.Top >= card.imgBox.Bottom)
+                       card.answerBox.Text = "Italy"
                        card.Button1.PerformClick()
                        Assert.True(card.IsDisposed)
                        Assert.True(backdrop.IsDisposed)
