@@ -72,6 +72,7 @@ Public Class Main
         Next
         If noFile Then
             MessageBox.Show("File not found")
+            DeleteSetBtn.Enabled = False
             TestQuestionBtn.Enabled = False
             AddQuestBtn.Enabled = False
             EditQuestBtn.Enabled = False
@@ -80,72 +81,72 @@ Public Class Main
             ' Set files are read line by line as "field,value". Only lines between
             ' "start,flashset" and "end,flashset" count, "start,<section>" opens an information or
             ' card section, and a card is kept only when "end,card" is reached.
-            Dim curreader As New System.IO.StreamReader(setFileName)
-            Dim inCardSet As Boolean = False
-            Dim line As String
-            Dim newCard As New Card
-            Dim field As String
-            Dim value As String
-            Dim secType As String
-            CurCardSet = New CardSet
-            CurCardSet.cardList = New List(Of Card)
-            ListView1.Items.Clear()
-            CurCardSet.path = setFileName
-            Do Until curreader.EndOfStream
-                line = curreader.ReadLine
-                Try
-                    ' A line with no comma makes IndexOf return -1, and Substring then throws the
-                    ' ArgumentOutOfRangeException caught below.
-                    field = line.Substring(0, line.IndexOf(","))
-                    ' The value is everything after the first comma, so values may contain commas:
-                    ' "question,Is 2,3 a pair?" gives field "question" and value "Is 2,3 a pair?".
-                    value = line.Substring(line.IndexOf(",") + 1)
-                    If inCardSet Then
-                        If field = "version" Then
-                            CurCardSet.version = New Version(value)
-                        ElseIf field = "start" Then
-                            secType = value
-                            ' A new "start" discards any card whose "end,card" line never came.
-                            newCard = New Card
-                        ElseIf field = "end" And value = "flashset" Then
-                            inCardSet = False
+            Using curreader As New System.IO.StreamReader(setFileName)
+                Dim inCardSet As Boolean = False
+                Dim line As String
+                Dim newCard As New Card
+                Dim field As String
+                Dim value As String
+                Dim secType As String
+                CurCardSet = New CardSet
+                CurCardSet.cardList = New List(Of Card)
+                ListView1.Items.Clear()
+                CurCardSet.path = setFileName
+                Do Until curreader.EndOfStream
+                    line = curreader.ReadLine
+                    Try
+                        ' A line with no comma makes IndexOf return -1, and Substring then throws the
+                        ' ArgumentOutOfRangeException caught below.
+                        field = line.Substring(0, line.IndexOf(","))
+                        ' The value is everything after the first comma, so values may contain commas:
+                        ' "question,Is 2,3 a pair?" gives field "question" and value "Is 2,3 a pair?".
+                        value = line.Substring(line.IndexOf(",") + 1)
+                        If inCardSet Then
+                            If field = "version" Then
+                                CurCardSet.version = New Version(value)
+                            ElseIf field = "start" Then
+                                secType = value
+                                ' A new "start" discards any card whose "end,card" line never came.
+                                newCard = New Card
+                            ElseIf field = "end" And value = "flashset" Then
+                                inCardSet = False
+                            Else
+                                Select Case secType
+                                    Case "information"
+                                        Select Case field
+                                            Case "name"
+                                                CurCardSet.name = value
+                                            Case "desc"
+                                                CurCardSet.descr = value
+                                            Case "author"
+                                                CurCardSet.author = value
+                                        End Select
+                                    Case "card"
+                                        Select Case field
+                                            Case "question"
+                                                newCard.question = value
+                                            Case "img"
+                                                newCard.imagePath = value
+                                            Case "answer"
+                                                newCard.answer = value
+                                            Case "end"
+                                                If value = "card" Then
+                                                    CurCardSet.cardList.Add(newCard)
+                                                    newCard = New Card
+                                                End If
+                                        End Select
+                                End Select
+                            End If
                         Else
-                            Select Case secType
-                                Case "information"
-                                    Select Case field
-                                        Case "name"
-                                            CurCardSet.name = value
-                                        Case "desc"
-                                            CurCardSet.descr = value
-                                        Case "author"
-                                            CurCardSet.author = value
-                                    End Select
-                                Case "card"
-                                    Select Case field
-                                        Case "question"
-                                            newCard.question = value
-                                        Case "img"
-                                            newCard.imagePath = value
-                                        Case "answer"
-                                            newCard.answer = value
-                                        Case "end"
-                                            If value = "card" Then
-                                                CurCardSet.cardList.Add(newCard)
-                                                newCard = New Card
-                                            End If
-                                    End Select
-                            End Select
+                            If field = "start" And value = "flashset" Then
+                                inCardSet = True
+                            End If
                         End If
-                    Else
-                        If field = "start" And value = "flashset" Then
-                            inCardSet = True
-                        End If
-                    End If
-                Catch ex As ArgumentOutOfRangeException
-                    'lines without a comma are skipped
-                End Try
-            Loop
-            curreader.Close()
+                    Catch ex As ArgumentOutOfRangeException
+                        'lines without a comma are skipped
+                    End Try
+                Loop
+            End Using
             For Each curCard As Card In CurCardSet.cardList
                 Dim newItem As New ListViewItem(curCard.question)
                 newItem.SubItems.Add(curCard.imagePath)

@@ -12,6 +12,11 @@ Public Class newStack
         For Each invalidChar As Char In System.IO.Path.GetInvalidFileNameChars()
             fileName = fileName.Replace(invalidChar.ToString(), "")
         Next
+        ' A name already listed would overwrite that set's file or list it twice.
+        If Main.setSelectBox.FindStringExact(fileName) <> -1 Then
+            MsgBox("A card set named " & fileName & " already exists.", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         newSet.path = UserPath & "\Cards\" & fileName & ".FlashCardSet"
         newSet.cardList = New List(Of Card)
 

@@ -82,6 +82,23 @@ Public Class FlashCardTests
                        Assert.Equal({"start,flashset", "version,1.0.3", "start,information", "name,Birds", "desc,Garden birds", "author,Ann", "end,information", "end,flashset"}, IO.File.ReadAllLines(file))
                        Assert.Equal("Birds", Forms.Main.setSelectBox.Text)
                        Assert.Empty(Rows())
+                       ' A second set of the same name is refused; the first keeps its file and its one entry.
+                       Dim refused As Boolean = False
+                       WhenShown("newStack", Sub(dialog)
+                                                 Dim newSet As newStack = DirectCast(dialog, newStack)
+                                                 newSet.nameBox.Text = "Birds"
+                                                 newSet.authorBox.Text = "Bob"
+                                                 WhenShown("MessageBoxForm", Sub(box)
+                                                                                 refused = True
+                                                                                 box.Close()
+                                                                             End Sub)
+                                                 newSet.submitBtn.PerformClick()
+                                                 newSet.Close()
+                                             End Sub)
+                       Forms.Main.NewSetBtn.PerformClick()
+                       Assert.True(refused)
+                       Assert.Contains("author,Ann", IO.File.ReadAllLines(file))
+                       Assert.Equal({"Birds"}, Forms.Main.setSelectBox.Items.Cast(Of String))
                    End Sub)
     End Sub
 
@@ -103,6 +120,21 @@ Public Class FlashCardTests
                        Assert.Equal({"Alpha"}, Forms.Main.setSelectBox.Items.Cast(Of String))
                        Assert.Equal({"A?||a"}, Rows())
                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASetWhoseFileIsMissingCannotBeDeleted()
+        WriteSet(Path.Combine(ProgramPath, "Alpha.set"), "Alpha", "A?||a")
+        WriteSet(Path.Combine(ProgramPath, "Cards", "Beta.set"), "Beta", "B?||b")
+        OnUiThread(Sub()
+                       Forms.Main.Show()
+                       IO.File.Delete(Path.Combine(ProgramPath, "Cards", "Beta.set"))
+                       WhenShown("MessageBoxForm", Sub(box) box.Close())
+                       Forms.Main.setSelectBox.SelectedIndex = 1
+                       Assert.False(Forms.Main.DeleteSetBtn.Enabled)
+                       Forms.Main.DeleteSetBtn.PerformClick()
+                   End Sub)
+        Assert.True(IO.File.Exists(Path.Combine(ProgramPath, "Alpha.set")))
     End Sub
 
     <Fact>
