@@ -270,6 +270,7 @@ Public Class S1
             Do Until fs.EndOfStream
                 read = fs.ReadLine
                 If Not read.StartsWith(";") Then
+                    part = ""
                     Try
                         part = read.Substring(0, read.IndexOf(","))
 

@@ -52,21 +52,21 @@ Public Class S2
         For Each inf As info In infoTable
             Select Case inf.name
                 Case "eula"
-                    ' The extension match is case-sensitive, so ".RTF", ".htm" or any other
-                    ' extension matches no case and neither viewer is hidden.
-                    Select Case System.IO.Path.GetExtension(inf.value)
+                    ' The extension matches in any letter case. Any other extension matches no
+                    ' case and neither viewer is hidden.
+                    Select Case System.IO.Path.GetExtension(inf.value).ToLower
                         Case ".rtf"
                             Me.RichTextBox1.LoadFile(inf.value)
                             Me.RichTextBox1.Show()
                             Me.WebBrowser1.Hide()
                         Case ".txt"
                             Dim FILE_NAME As String = inf.value
-                            Dim File_Reader As New System.IO.StreamReader(FILE_NAME, System.Text.Encoding.UTF7)
+                            Dim File_Reader As New System.IO.StreamReader(FILE_NAME)
                             Me.RichTextBox1.Text = File_Reader.ReadToEnd()
                             File_Reader.Close()
                             Me.RichTextBox1.Show()
                             Me.WebBrowser1.Hide()
-                        Case ".html"
+                        Case ".html", ".htm"
                             ' The value is appended to the current directory, so it must be a
                             ' relative path.
                             Me.WebBrowser1.Url = New System.Uri(My.Computer.FileSystem.CurrentDirectory & "\" & inf.value)

@@ -40,11 +40,11 @@ Public Class S3
         Button2.Text = textRep(Button2.Text)
         For Each entry As info In infoTable
             If entry.name = "changelog" Then
-                Select Case System.IO.Path.GetExtension(entry.value)
+                Select Case System.IO.Path.GetExtension(entry.value).ToLower
                     Case ".rtf"
                         RichTextBox1.LoadFile(entry.value)
                     Case ".txt"
-                        Dim reader As New System.IO.StreamReader(entry.value, System.Text.Encoding.UTF7)
+                        Dim reader As New System.IO.StreamReader(entry.value)
                         RichTextBox1.Text = reader.ReadToEnd()
                         reader.Close()
                 End Select

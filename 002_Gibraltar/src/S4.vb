@@ -141,6 +141,7 @@ Public Class S4
                 g.InterpolationMode = InterpolationMode.HighQualityBicubic
                 g.DrawImage(sect.imageIcon, 0, 0, smImgList.ImageSize.Width, smImgList.ImageSize.Height)
                 g.Flush()
+                g.Dispose()
                 smImgList.Images.Add(bm)
             Catch ex As ArgumentNullException
                 imgList.Images.Add(My.Resources.exe)
@@ -193,6 +194,7 @@ Public Class S4
                     g.InterpolationMode = InterpolationMode.HighQualityBicubic
                     g.DrawImage(sections.Item(lvi.Index).imageIcon, 0, 0, smImgList.ImageSize.Width, smImgList.ImageSize.Height)
                     g.Flush()
+                    g.Dispose()
                     smImgList.Images.Add(bm)
                 Catch ex As ArgumentNullException
                     imgList.Images.Add(My.Resources.exe)

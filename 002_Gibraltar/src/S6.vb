@@ -1,6 +1,8 @@
 Imports WMPLib
 Imports System.IO
 Public Class S6
+    ' Set when a step of the install failed.
+    Dim failed As Boolean = False
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
        
@@ -171,8 +173,8 @@ Public Class S6
                 ' non-empty value is logged as "reg,change,key,name,old,new", and anything else as
                 ' "reg,add,key,name,new". A missing key or value reads as Nothing, which compares
                 ' equal to "" and is logged as an add.
-                If Not My.Computer.Registry.GetValue(sReg.key, sReg.valueName, Nothing) = "" Then
-                    data = data + "reg,change," + sReg.key + "," + sReg.valueName + "," + My.Computer.Registry.GetValue(sReg.key, sReg.valueName, Nothing) + "," + sReg.value + vbNewLine
+                If Not CStr(My.Computer.Registry.GetValue(sReg.key, sReg.valueName, Nothing)) = "" Then
+                    data = data + "reg,change," + sReg.key + "," + sReg.valueName + "," + CStr(My.Computer.Registry.GetValue(sReg.key, sReg.valueName, Nothing)) + "," + sReg.value + vbNewLine
                 Else
                     data = data + "reg,add," + sReg.key + "," + sReg.valueName + "," + sReg.value + vbNewLine
                 End If
@@ -186,10 +188,10 @@ Public Class S6
             For Each sRegFil In regFiles
                 ' Shell does not wait by default, so the silent regedit imports may still be
                 ' running when the next step begins. These imports are not added to the log.
-                Shell("regedit.exe /s " + sRegFil, AppWinStyle.Hide)
+                Shell("regedit.exe /s """ + sRegFil + """", AppWinStyle.Hide)
                 ' This reuses the last registry-value position, so the bar holds still while .reg
-                ' files are imported.
-                BackgroundWorker1.ReportProgress((10 / regList.Count) * i + 80, "Registering file" + sRegFil)
+                ' files are imported (at 80 when there are no registry values).
+                BackgroundWorker1.ReportProgress((10 / Math.Max(regList.Count, 1)) * i + 80, "Registering file" + sRegFil)
             Next
             'XXXXXXXXXXXXX------Applications------XXXXXXXXXXXXXX
             unFile = sRegApp
@@ -285,8 +287,8 @@ Public Class S6
                         sReg2.value = textRep(sReg2.value)
                         'data
                         Try
-                            If Not My.Computer.Registry.GetValue(sReg2.key, sReg2.valueName, Nothing) = "" Then
-                                data = data + "reg,change," + sReg2.key + "," + sReg2.valueName + "," + My.Computer.Registry.GetValue(sReg2.key, sReg2.valueName, Nothing) + "," + sReg2.value + vbNewLine
+                            If Not CStr(My.Computer.Registry.GetValue(sReg2.key, sReg2.valueName, Nothing)) = "" Then
+                                data = data + "reg,change," + sReg2.key + "," + sReg2.valueName + "," + CStr(My.Computer.Registry.GetValue(sReg2.key, sReg2.valueName, Nothing)) + "," + sReg2.value + vbNewLine
                             Else
                                 data = data + "reg,add," + sReg2.key + "," + sReg2.valueName + "," + sReg2.value + vbNewLine
                             End If
@@ -300,8 +302,8 @@ Public Class S6
                     'Register Files
                     Dim sRegFil2 As String
                     For Each sRegFil2 In sect.regFiles
-                        Shell("regedit.exe /s " + sRegFil2, AppWinStyle.Hide)
-                        BackgroundWorker1.ReportProgress((10 / sect.regList.Count) * i + 80, "Registering file" + sRegFil2)
+                        Shell("regedit.exe /s """ + sRegFil2 + """", AppWinStyle.Hide)
+                        BackgroundWorker1.ReportProgress((10 / Math.Max(sect.regList.Count, 1)) * i + 80, "Registering file" + sRegFil2)
                     Next
 
                     'XXXXXXXXXXXXX------Applications------XXXXXXXXXXXXXX
@@ -445,6 +447,7 @@ Public Class S6
             sCFW.Close()
         Catch ex As Exception
             If noiseLvl >= 1 Then MessageBox.Show(ex.Message)
+            failed = True
         End Try
         e.Result = data
     End Sub
@@ -468,7 +471,9 @@ Public Class S6
             dbgForm.ShowDialog()
         End If
         'Check settings
-        If noiseLvl >= 1 Then
+        If failed Then
+            ' A failed install was reported above; it neither shows the finish page nor restarts.
+        ElseIf noiseLvl >= 1 Then
             ' At noiseLvl 1 or higher the next page is shown, and the restart option is honoured
             ' only at noiseLvl 0.
             S7.Show()

@@ -105,6 +105,7 @@ Public Class SetupTests
     <Fact>
     Public Sub InstallCopiesRegistersLinksAndLeavesTheUninstaller()
         Machine.UseConfig(Machine.Config(name, {"readme,%INSTALLDIR%\readme.html", "author,Tester"}, ProductBlocks()))
+        Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & name, "Setting", 5)
         OnUiThread(Sub()
                        Forms.S1.Show()
                        instLoc = install
@@ -125,8 +126,35 @@ Public Class SetupTests
         Assert.Contains("Target=" & install & "\" & name & ".exe", IO.File.ReadAllLines(link))
         Assert.Contains("Arguments=-x", IO.File.ReadAllLines(link))
         Dim log() As String = IO.File.ReadAllLines(Path.Combine(Machine.Uninstaller(name), "setup.cfg"))
-        Assert.Equal({"sDir = " & install, "shDir = " & name, "copyFile,files\FlashCard.exe," & install & "\" & name & ".exe", "reg,add,HKEY_LOCAL_MACHINE\Software\" & name & ",Setting,after"}, log.Take(4))
+        Assert.Equal({"sDir = " & install, "shDir = " & name, "copyFile,files\FlashCard.exe," & install & "\" & name & ".exe", "reg,change,HKEY_LOCAL_MACHINE\Software\" & name & ",Setting,5,after"}, log.Take(4))
         Assert.Contains("link," & Machine.Programs & "\" & name & "\Program.lnk", log)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedInstallNeitherFinishesNorRestarts()
+        ' A key under an unknown root cannot be written.
+        Machine.UseConfig(Machine.Config(name, {"defaultDir," & install, "restart,true"}, "start,reg", "HKLM\Software\" & name & ",Setting,after", "end,reg"))
+        Dim requests As String = Path.Combine(Machine.Stubs, "shutdown.log")
+        Dim before As Integer = If(IO.File.Exists(requests), IO.File.ReadAllLines(requests).Length, 0)
+        Dim told As Boolean = False
+        OnUiThread(Sub()
+                       Forms.S1.Show()
+                       WhenShown("MessageBoxForm", Sub(box)
+                                                       told = True
+                                                       box.Close()
+                                                   End Sub)
+                       Dim installing As S6 = Forms.S6
+                       installing.Show()
+                       WaitFor(Function() installing.IsDisposed)
+                       Assert.True(told)
+                       Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(form) form.Name = "S7")
+                       noiseLvl = 0
+                       installing = Forms.S6
+                       installing.Show()
+                       WaitFor(Function() installing.IsDisposed)
+                   End Sub)
+        Threading.Thread.Sleep(3000)
+        Assert.Equal(before, If(IO.File.Exists(requests), IO.File.ReadAllLines(requests).Length, 0))
     End Sub
 
     <Fact>
@@ -197,18 +225,34 @@ Public Class SetupTests
 
     <Fact>
     Public Sub RegFilesAreImported()
-        Dim setup As String = Machine.SetupFolder(Machine.Config(name, {"defaultDir," & install}, "start,regFiles", "import.reg", "end,regFiles"))
+        Dim setup As String = Machine.SetupFolder(Machine.Config(name, {"defaultDir," & install}, "start,regFiles", "import.reg", "end,regFiles",
+            "start,section", "start,sectionInfo", "name,Settings", "end,sectionInfo", "start,regFiles", "import.reg", "end,regFiles", "end,section"))
         IO.File.WriteAllLines(Path.Combine(Path.GetDirectoryName(setup), "import.reg"), {"Windows Registry Editor Version 5.00", "",
             "[HKEY_LOCAL_MACHINE\Software\" & name & "\Imported]", """Value""=""from \""the\"" file""", "@=""C:\\default"""})
         Run(setup, "/s")
         WaitFor(Function() GetReg("HKEY_LOCAL_MACHINE\Software\" & name & "\Imported", "Value") IsNot Nothing, 20)
         Assert.Equal("from ""the"" file", GetReg("HKEY_LOCAL_MACHINE\Software\" & name & "\Imported", "Value"))
         Assert.Equal("C:\default", GetReg("HKEY_LOCAL_MACHINE\Software\" & name & "\Imported", ""))
+        Assert.True(IO.File.Exists(Path.Combine(Machine.Uninstaller(name), "setup.cfg")))
+    End Sub
+
+    <Fact>
+    Public Sub LicenceAndChangeLogAreShownAsWritten()
+        Dim text As String = "Use it with C++, +1 for sharing, 5 " & ChrW(&H20AC) & "."
+        IO.File.WriteAllText(Path.Combine(Machine.Here, "terms.txt"), text)
+        Machine.UseConfig(Machine.Config(name, {"eula,terms.txt", "changelog,terms.txt"}))
+        OnUiThread(Sub()
+                       Forms.S1.Show()
+                       Press("Button1")
+                       Assert.Equal(text, Page().Controls.Find("RichTextBox1", True)(0).Text)
+                       Press("Button1")
+                       Assert.Equal(text, Page().Controls.Find("RichTextBox1", True)(0).Text)
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub LanguageFileTextsReachThePage()
-        IO.File.WriteAllLines(Path.Combine(Machine.Here, "german.lng"), {"; German", "start,language", "start,welcome", "title,Willkommen", "intro,Willkommen bei %NAME%.", "end,welcome",
+        IO.File.WriteAllLines(Path.Combine(Machine.Here, "german.lng"), {"; German", "start,language", "start,welcome", "title,Willkommen", "", "no comma", "intro,Willkommen bei %NAME%.", "end,welcome",
                                                                        "start,common", "next,Weiter >", "end,common"})
         Machine.UseConfig(Machine.Config(name, {"language,german.lng"}))
         OnUiThread(Sub()
