@@ -199,7 +199,7 @@ Public Class Main
                             Dim exePath As String = filePath
                             My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\" & fileName, True).DeleteValue("", False)
                             My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\", True).DeleteSubKey(fileName, False)
-                            BackgroundWorker1.ReportProgress(((10 / My.Computer.FileSystem.GetFiles(sDirStr, FileIO.SearchOption.SearchAllSubDirectories, "*.exe").Count * x) + 80), progText)
+                            BackgroundWorker1.ReportProgress(((10 / fileList.Count * x) + 80), progText)
                             log &= dateStr() & "App Paths entry for " & fileName & " removed" & vbCrLf
                         End If
                     Next
@@ -278,7 +278,7 @@ Public Class Main
                     x += 1
                     Try
                         My.Computer.FileSystem.DeleteDirectory(folder, FileIO.DeleteDirectoryOption.DeleteAllContents)
-                        BackgroundWorker1.ReportProgress(80 / fileCount * x, progText & folder & " from " & sDirStr)
+                        BackgroundWorker1.ReportProgress(80, progText & folder & " from " & sDirStr)
                         log &= dateStr() & "Folder " & folder & " deleted" & vbCrLf
                     Catch ex As Exception
                         log &= dateStr() & "Can't delete folder " & folder & ": " & ex.Message & vbCrLf
