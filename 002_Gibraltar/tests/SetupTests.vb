@@ -37,6 +37,12 @@ Public Class SetupTests
         WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(form) form.Name = pageName AndAlso form.Visible))
     End Sub
 
+    ''' <summary>The restart requests that the shutdown stand-in has logged.</summary>
+    Private Function RestartRequests() As String()
+        Dim requests As String = Path.Combine(Machine.Stubs, "shutdown.log")
+        Return If(IO.File.Exists(requests), IO.File.ReadAllLines(requests), New String() {})
+    End Function
+
     ''' <summary>The product's files: the program as name.exe, and a card set when the part is chosen.</summary>
     Private Function ProductBlocks() As String()
         Return {"start,files", "files\FlashCard.exe,%INSTALLDIR%\" & name & ".exe", "end,files",
@@ -134,8 +140,7 @@ Public Class SetupTests
     Public Sub AFailedInstallNeitherFinishesNorRestarts()
         ' A key under an unknown root cannot be written.
         Machine.UseConfig(Machine.Config(name, {"defaultDir," & install, "restart,true"}, "start,reg", "HKLM\Software\" & name & ",Setting,after", "end,reg"))
-        Dim requests As String = Path.Combine(Machine.Stubs, "shutdown.log")
-        Dim before As Integer = If(IO.File.Exists(requests), IO.File.ReadAllLines(requests).Length, 0)
+        Dim before As Integer = RestartRequests().Length
         Dim told As Boolean = False
         OnUiThread(Sub()
                        Forms.S1.Show()
@@ -154,7 +159,7 @@ Public Class SetupTests
                        WaitFor(Function() installing.IsDisposed)
                    End Sub)
         Threading.Thread.Sleep(3000)
-        Assert.Equal(before, If(IO.File.Exists(requests), IO.File.ReadAllLines(requests).Length, 0))
+        Assert.Equal(before, RestartRequests().Length)
     End Sub
 
     <Fact>
@@ -187,12 +192,11 @@ Public Class SetupTests
     <Fact>
     Public Sub QuietInstallHonoursTheRestartEntry()
         Dim setup As String = Machine.SetupFolder(Machine.Config(name, {"defaultDir," & install, "restart,true"}, ProductBlocks()))
-        Dim requests As String = Path.Combine(Machine.Stubs, "shutdown.log")
-        Dim before As Integer = If(IO.File.Exists(requests), IO.File.ReadAllLines(requests).Length, 0)
+        Dim before As Integer = RestartRequests().Length
         Run(setup, "/q")
         Assert.True(IO.File.Exists(Path.Combine(install, name & ".exe")))
-        WaitFor(Function() IO.File.Exists(requests) AndAlso IO.File.ReadAllLines(requests).Length > before, 20)
-        Assert.Equal("/r /t 0", IO.File.ReadAllLines(requests).Last())
+        WaitFor(Function() RestartRequests().Length > before, 20)
+        Assert.Equal("/r /t 0", RestartRequests().Last())
     End Sub
 
     <Fact>

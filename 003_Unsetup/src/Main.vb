@@ -275,7 +275,6 @@ Public Class Main
                 'Deleting folders
                 For Each folder As String In My.Computer.FileSystem.GetDirectories(sDirStr, FileIO.SearchOption.SearchTopLevelOnly)
                     log &= dateStr() & "Deleting folder " & folder & vbCrLf
-                    x += 1
                     Try
                         My.Computer.FileSystem.DeleteDirectory(folder, FileIO.DeleteDirectoryOption.DeleteAllContents)
                         BackgroundWorker1.ReportProgress(80, progText & folder & " from " & sDirStr)
