@@ -1,6 +1,6 @@
 Public NotInheritable Class About
 
-    Private Sub Dialog1_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub About_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         ' Set the title of the form.
         If My.Application.Info.Title <> "" Then
             ApplicationTitle.Text = My.Application.Info.Title
@@ -10,10 +10,10 @@ Public NotInheritable Class About
                                     System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
         End If
 
-        'Formulate and set the version infomation
+        'Formulate and set the version information
         Version.Text = [String].Format(Version.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build)
 
-        'Declare and sets the copyright text
+        'Set the copyright text
         Copyright.Text = My.Application.Info.Copyright
 
         'Appends Additional text to the copyright label depending on the version revision
@@ -21,7 +21,7 @@ Public NotInheritable Class About
         Dim assemblyInfo As Version = My.Application.Info.Version
         Select Case assemblyInfo.Revision
             Case Is < 100
-                Copyright.Text() = "Pre-Release (Revision " & My.Application.Info.Version.Revision.ToString & ")" & vbNewLine & Copyright.Text
+                Copyright.Text = "Pre-Release (Revision " & My.Application.Info.Version.Revision.ToString & ")" & vbNewLine & Copyright.Text
             Case Is > 100
                 ' Drops the first two digits, so revision 1203 shows as "Update 03" and 101 as
                 ' "Update 1".

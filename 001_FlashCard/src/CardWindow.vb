@@ -1,7 +1,7 @@
 Public Class CardWindow
     Dim curIndex As Integer = 0
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CardWindow_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Background.Visible = True
         ' Relative image paths are resolved against the current directory, so it is set to the
         ' card set's folder first.

@@ -1,19 +1,19 @@
 Public Class Main
-    Dim searchSting As String = "*.set;*.FlashCardSet"
+    Dim searchString As String = "*.set;*.FlashCardSet"
 
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        For Each file As String In My.Computer.FileSystem.GetFiles(ProgramPath, FileIO.SearchOption.SearchTopLevelOnly, searchSting.Split(";"c))
+        For Each file As String In My.Computer.FileSystem.GetFiles(ProgramPath, FileIO.SearchOption.SearchTopLevelOnly, searchString.Split(";"c))
             setSelectBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(file))
         Next
 
         If My.Computer.FileSystem.DirectoryExists(ProgramPath & "\Cards") Then
-            For Each file As String In My.Computer.FileSystem.GetFiles(ProgramPath & "\Cards", FileIO.SearchOption.SearchTopLevelOnly, searchSting.Split(";"c))
+            For Each file As String In My.Computer.FileSystem.GetFiles(ProgramPath & "\Cards", FileIO.SearchOption.SearchTopLevelOnly, searchString.Split(";"c))
                 setSelectBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(file))
             Next
         End If
 
         If My.Computer.FileSystem.DirectoryExists(AllUsersPath & "\Cards") Then
-            For Each file As String In My.Computer.FileSystem.GetFiles(AllUsersPath & "\Cards", FileIO.SearchOption.SearchTopLevelOnly, searchSting.Split(";"c))
+            For Each file As String In My.Computer.FileSystem.GetFiles(AllUsersPath & "\Cards", FileIO.SearchOption.SearchTopLevelOnly, searchString.Split(";"c))
                 setSelectBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(file))
             Next
         End If
@@ -22,7 +22,7 @@ Public Class Main
             My.Computer.FileSystem.CreateDirectory(UserPath & "\Cards")
         End If
 
-        For Each file As String In My.Computer.FileSystem.GetFiles(UserPath & "\Cards", FileIO.SearchOption.SearchTopLevelOnly, searchSting.Split(";"c))
+        For Each file As String In My.Computer.FileSystem.GetFiles(UserPath & "\Cards", FileIO.SearchOption.SearchTopLevelOnly, searchString.Split(";"c))
             setSelectBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(file))
         Next
 
@@ -39,7 +39,7 @@ Public Class Main
         End If
     End Sub
    
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles setSelectBox.SelectedIndexChanged
+    Private Sub setSelectBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles setSelectBox.SelectedIndexChanged
         ' Mono raises this with no set chosen when the chosen set is removed from the list.
         If setSelectBox.SelectedIndex = -1 Then Exit Sub
         DeleteSetBtn.Enabled = True
@@ -162,7 +162,7 @@ Public Class Main
         End If
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestQuestionBtn.Click
+    Private Sub TestQuestionBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestQuestionBtn.Click
         ' Rows in ListView1 and entries in cardList are filled and removed in the same order, so a
         ' row index is also the card index.
         Playlist.Add(CurCardSet.cardList.Item(ListView1.SelectedIndices(0)))
@@ -186,12 +186,12 @@ Public Class Main
 
     Private Sub DeleteSetBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteSetBtn.Click
         My.Computer.FileSystem.DeleteFile(CurCardSet.path)
-        Dim removeIdex As Integer = setSelectBox.SelectedIndex
-        Me.setSelectBox.Items.RemoveAt(removeIdex)
+        Dim removeIndex As Integer = setSelectBox.SelectedIndex
+        Me.setSelectBox.Items.RemoveAt(removeIndex)
         ' Selection moves to the previous set, else the first, else none. A new index reloads that
         ' set.
-        If Not removeIdex = 0 Then
-            setSelectBox.SelectedIndex = removeIdex - 1
+        If Not removeIndex = 0 Then
+            setSelectBox.SelectedIndex = removeIndex - 1
         ElseIf Not setSelectBox.Items.Count = 0 Then
             setSelectBox.SelectedIndex = 0
         Else
