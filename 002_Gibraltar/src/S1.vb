@@ -42,7 +42,7 @@ Public Class S1
                     End If
             End Select
         Next
-        Dim bigSR As StreamReader
+        Dim cfgReader As StreamReader
         Dim line As String
         Dim key As String
         Dim value As String
@@ -60,16 +60,16 @@ Public Class S1
         regFiles.Clear()
         sections.Clear()
         ' install.cfg is decoded as UTF-7.
-        bigSR = New StreamReader("install.cfg", System.Text.Encoding.UTF7)
+        cfgReader = New StreamReader("install.cfg", System.Text.Encoding.UTF7)
         Dim sect As New section
-        Dim info1Bln As Boolean = False
+        Dim infoBln As Boolean = False
         Dim startBln As Boolean = False
-        Dim files1Bln As Boolean = False
-        Dim reg1Bln As Boolean = False
-        Dim regFiles1Bln As Boolean = False
-        Dim shortcuts1Bln As Boolean = False
-        Dim theme1Bln As Boolean = False
-        Dim sect1bln As Boolean = False
+        Dim filesBln As Boolean = False
+        Dim regBln As Boolean = False
+        Dim regFilesBln As Boolean = False
+        Dim shortcutsBln As Boolean = False
+        Dim themeBln As Boolean = False
+        Dim startupBln As Boolean = False
         Dim section As Boolean = False 'in section
         ' A fresh section needs its own lists and defaults to selected. The reset after
         ' end,section must match this.
@@ -80,28 +80,26 @@ Public Class S1
             .regList = New List(Of reg)
             .selected = True
         End With
-        Do Until bigSR.EndOfStream
-            line = bigSR.ReadLine
+        Do Until cfgReader.EndOfStream
+            line = cfgReader.ReadLine
             If line.StartsWith(";") Or line = "" Then 'if it's a comment or a blank space
             Else 'if it's not
                 key = ""
                 value = ""
-                Dim cmdBreakException As Exception
                 ' Lines split at the first comma, so "a,b,c" gives key "a" and value "b,c". With
                 ' no comma, Substring throws and key and value stay empty.
                 Try
                     key = line.Substring(0, line.IndexOf(","))
                     value = line.Substring(line.IndexOf(",") + 1)
                 Catch ex As ArgumentOutOfRangeException
-                    cmdBreakException = ex
                 End Try
                 ' Every line is ignored until start,installer, and again after end,installer.
-                If Not startBln Then '^^ if it's not in a II section ^^
+                If Not startBln Then 'if it's not in the installer block
                     If key = "start" And value = "installer" Then startBln = True
-                Else 'if it's in a II section
+                Else 'if it's in the installer block
                     ' Inside an open block every line except "end" is data, even a start line.
                     ' Blocks must therefore be closed before the next one opens.
-                    If info1Bln And Not key = "end" Then
+                    If infoBln And Not key = "end" Then
                         info = New info
                         info.name = key : info.value = value
                         ' Between start,section and end,section, entries go to the current section
@@ -128,11 +126,11 @@ Public Class S1
                                 Case "selected" : sect.selected = Convert.ToBoolean(info.value)
                             End Select
                         End If
-                    ElseIf theme1Bln And Not key = "end" Then
+                    ElseIf themeBln And Not key = "end" Then
                         thm = New info
                         thm.name = key : thm.value = value
                         themeTable.Add(thm)
-                    ElseIf files1Bln And Not key = "end" Then
+                    ElseIf filesBln And Not key = "end" Then
                         file = New file
                         file.source = key : file.destination = value
                         If Not section Then
@@ -140,7 +138,7 @@ Public Class S1
                         Else
                             sect.files.Add(file)
                         End If
-                    ElseIf reg1Bln And Not key = "end" Then
+                    ElseIf regBln And Not key = "end" Then
                         reg = New reg
                         reg.key = key
                         ' The value must hold a second comma. "Name,Data" gives valueName "Name"
@@ -152,14 +150,14 @@ Public Class S1
                         Else
                             sect.regList.Add(reg)
                         End If
-                    ElseIf regFiles1Bln And Not key = "end" Then
+                    ElseIf regFilesBln And Not key = "end" Then
                         If Not section Then
                             ' The whole line is kept unsplit, so commas in it survive.
                             regFiles.Add(line)
                         Else
                             sect.regFiles.Add(line)
                         End If
-                    ElseIf shortcuts1Bln And Not key = "end" Then
+                    ElseIf shortcutsBln And Not key = "end" Then
                         ' Format: location,link[,args[,workingDir[,icon]]]. When a comma is
                         ' missing, the inner Substring throws, and the last field keeps the rest.
                         ' So "desk,app.exe,-x" gives link "app.exe" and args "-x". The icon takes
@@ -193,26 +191,26 @@ Public Class S1
                         Select Case key
                             Case "start"
                                 Select Case value
-                                    Case "information", "sectionInfo" : info1Bln = True
-                                    Case "theme" : theme1Bln = True
-                                    Case "files" : files1Bln = True
-                                    Case "reg" : reg1Bln = True
-                                    Case "regFiles" : regFiles1Bln = True
-                                    Case "shortcuts" : shortcuts1Bln = True
-                                    Case "startup" : sect1bln = True
+                                    Case "information", "sectionInfo" : infoBln = True
+                                    Case "theme" : themeBln = True
+                                    Case "files" : filesBln = True
+                                    Case "reg" : regBln = True
+                                    Case "regFiles" : regFilesBln = True
+                                    Case "shortcuts" : shortcutsBln = True
+                                    Case "startup" : startupBln = True
                                     ' Only a flag is set. The section object was already prepared,
                                     ' so nested start,section lines feed the same section.
                                     Case "section" : section = True
                                 End Select
                             Case "end"
                                 Select Case value
-                                    Case "information", "sectionInfo" : info1Bln = False
-                                    Case "theme" : theme1Bln = False
-                                    Case "files" : files1Bln = False
-                                    Case "reg" : reg1Bln = False
-                                    Case "regFiles" : regFiles1Bln = False
-                                    Case "shortcuts" : shortcuts1Bln = False
-                                    Case "startup" : sect1bln = False
+                                    Case "information", "sectionInfo" : infoBln = False
+                                    Case "theme" : themeBln = False
+                                    Case "files" : filesBln = False
+                                    Case "reg" : regBln = False
+                                    Case "regFiles" : regFilesBln = False
+                                    Case "shortcuts" : shortcutsBln = False
+                                    Case "startup" : startupBln = False
                                     Case "installer" : startBln = False
                                     Case "section"
                                         ' Only an open section is committed. A section with no
@@ -236,7 +234,7 @@ Public Class S1
                 End If
             End If
         Loop
-        bigSR.Close()
+        cfgReader.Close()
         ' The language file and the music are named in the information block.
         For Each entry As info In infoTable
             Select Case entry.name
@@ -258,17 +256,17 @@ Public Class S1
         finLang.Clear()
         ' With no language file, the designer texts stay.
         If Not langPath = "" Then
-            Dim fs As StreamReader
+            Dim langReader As StreamReader
             Dim read As String
             Dim part As String
-            Dim value1 As String
-            Dim info1 As info
-            Dim section1 As String
-            Dim glbln1 As Boolean = False
-            Dim sctbln1 As Boolean = False
-            fs = New StreamReader(langPath, System.Text.Encoding.UTF7)
-            Do Until fs.EndOfStream
-                read = fs.ReadLine
+            Dim langValue As String
+            Dim langInfo As info
+            Dim langSect As String
+            Dim langBln As Boolean = False
+            Dim langSectBln As Boolean = False
+            langReader = New StreamReader(langPath, System.Text.Encoding.UTF7)
+            Do Until langReader.EndOfStream
+                read = langReader.ReadLine
                 If Not read.StartsWith(";") Then
                     part = ""
                     Try
@@ -277,42 +275,43 @@ Public Class S1
                     Catch ex As ArgumentOutOfRangeException
 
                     End Try
-                    ' IndexOf returns -1 when there is no comma, so value1 is then the whole line.
-                    value1 = read.Substring(read.IndexOf(",") + 1)
-                    If Not glbln1 Then
+                    ' IndexOf returns -1 when there is no comma, so langValue is then the whole
+                    ' line.
+                    langValue = read.Substring(read.IndexOf(",") + 1)
+                    If Not langBln Then
                         ' There is no end,language case, so once opened the language block runs to
                         ' end of file.
-                        If part = "start" And value1 = "language" Then glbln1 = True
+                        If part = "start" And langValue = "language" Then langBln = True
                     Else
-                        If sctbln1 And Not part = "end" Then
-                            info1 = New info
-                            info1.name = part : info1.value = value1
-                            Select Case section1
-                                Case "information" : infoLang.Add(info1)
-                                Case "common" : commonLang.Add(info1)
-                                Case "about" : aboutLang.Add(info1)
-                                Case "welcome" : welcomeLang.Add(info1)
-                                Case "eula" : eulaLang.Add(info1)
-                                Case "changelog" : logLang.Add(info1)
-                                Case "loc" : locLang.Add(info1)
-                                Case "oldVersion" : oldVLang.Add(info1)
-                                Case "unOldVersion" : uOldVLang.Add(info1)
-                                Case "music" : musicLang.Add(info1)
-                                Case "install" : instLang.Add(info1)
-                                Case "fin" : finLang.Add(info1)
+                        If langSectBln And Not part = "end" Then
+                            langInfo = New info
+                            langInfo.name = part : langInfo.value = langValue
+                            Select Case langSect
+                                Case "information" : infoLang.Add(langInfo)
+                                Case "common" : commonLang.Add(langInfo)
+                                Case "about" : aboutLang.Add(langInfo)
+                                Case "welcome" : welcomeLang.Add(langInfo)
+                                Case "eula" : eulaLang.Add(langInfo)
+                                Case "changelog" : logLang.Add(langInfo)
+                                Case "loc" : locLang.Add(langInfo)
+                                Case "oldVersion" : oldVLang.Add(langInfo)
+                                Case "unOldVersion" : uOldVLang.Add(langInfo)
+                                Case "music" : musicLang.Add(langInfo)
+                                Case "install" : instLang.Add(langInfo)
+                                Case "fin" : finLang.Add(langInfo)
                             End Select
                         Else
                             ' start,<name> picks the target list. Entries under a name not listed
                             ' below are read and dropped.
                             Select Case part
-                                Case "start" : sctbln1 = True : section1 = value1
-                                Case "end" : section1 = "" : sctbln1 = False
+                                Case "start" : langSectBln = True : langSect = langValue
+                                Case "end" : langSect = "" : langSectBln = False
                             End Select
                         End If
                     End If
                 End If
             Loop
-            fs.Close()
+            langReader.Close()
         End If
         ' Entries are applied in file order, so a repeated name overrides the earlier one.
         For Each entry As info In welcomeLang
