@@ -17,26 +17,26 @@ Public Class S2
 
     Private Sub S2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         setTheme(Me, PictureBox1, Panel1, Me)
-        For Each b As info In eulaLang
-            Select Case b.name
+        For Each entry As info In eulaLang
+            Select Case entry.name
                 Case "title"
                     ' The "%NAME% Setup - " prefix is kept here so textRep below still sees it.
-                    Me.Text = "%NAME% Setup - " + b.value
-                    Me.Label5.Text = b.value
+                    Me.Text = "%NAME% Setup - " + entry.value
+                    Me.Label5.Text = entry.value
                 Case "intro"
-                    Me.Label1.Text = b.value
+                    Me.Label1.Text = entry.value
                 Case "info"
-                    Me.Label2.Text = b.value
+                    Me.Label2.Text = entry.value
                 Case "agree"
-                    Me.Button1.Text = b.value
+                    Me.Button1.Text = entry.value
                 Case "disagree"
-                    Me.Button2.Text = b.value
+                    Me.Button2.Text = entry.value
             End Select
         Next
-        For Each b As info In commonLang
-            Select Case b.name
+        For Each entry As info In commonLang
+            Select Case entry.name
                 Case "back"
-                    Me.Button3.Text = b.value
+                    Me.Button3.Text = entry.value
             End Select
         Next
         ' This runs after both translation loops, so translated values and untranslated designer
@@ -60,10 +60,9 @@ Public Class S2
                             Me.RichTextBox1.Show()
                             Me.WebBrowser1.Hide()
                         Case ".txt"
-                            Dim FILE_NAME As String = inf.value
-                            Dim File_Reader As New System.IO.StreamReader(FILE_NAME)
-                            Me.RichTextBox1.Text = File_Reader.ReadToEnd()
-                            File_Reader.Close()
+                            Dim reader As New System.IO.StreamReader(inf.value)
+                            Me.RichTextBox1.Text = reader.ReadToEnd()
+                            reader.Close()
                             Me.RichTextBox1.Show()
                             Me.WebBrowser1.Hide()
                         Case ".html", ".htm"

@@ -1,15 +1,15 @@
 Public Class S4b
-    Public regDir As Object = "HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Uninstall\"
+    Public regDir As String = "HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Uninstall\"
     ' The uninstaller's process. Mono names a program that Shell starts after its runtime, not after
     ' the uninstaller, so the wait below also watches this process.
     Dim uninstaller As Integer
 
     Private Sub S4b_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         setTheme(Me, PictureBox1, Panel1, Me)
-        Dim checkTheVar = 1
-        ' Silent mode (noiseLvl -1) runs the uninstaller hidden; otherwise window style 1 shows it
-        ' normally with focus.
-        If noiseLvl = -1 Then checkTheVar = 0
+        Dim windowStyle As AppWinStyle = AppWinStyle.NormalFocus
+        ' Silent mode (noiseLvl -1) runs the uninstaller hidden; otherwise it shows normally with
+        ' focus.
+        If noiseLvl = -1 Then windowStyle = AppWinStyle.Hide
 
         Dim info As info
         For Each info In uOldVLang
@@ -35,11 +35,10 @@ Public Class S4b
             End If
         Next file
 
-        Dim info2 As info
-        For Each info2 In infoTable
-            Select Case info2.name
+        For Each info In infoTable
+            Select Case info.name
                 ' The product's "name" entry selects its own subkey under Uninstall.
-                Case "name" : regDir = regDir + info2.value
+                Case "name" : regDir = regDir + info.value
             End Select
         Next
 
@@ -48,9 +47,9 @@ Public Class S4b
             ' A missing value also compares equal to "", so without a quiet command the plain one
             ' runs with " /q".
             If regValue(regDir, "QuietUninstallString") = "" Then
-                uninstaller = Shell(regValue(regDir, "UninstallString") + " /q", checkTheVar)
+                uninstaller = Shell(regValue(regDir, "UninstallString") + " /q", windowStyle)
             Else
-                uninstaller = Shell(regValue(regDir, "QuietUninstallString"), checkTheVar)
+                uninstaller = Shell(regValue(regDir, "QuietUninstallString"), windowStyle)
             End If
 
         Catch ex As System.IO.FileNotFoundException

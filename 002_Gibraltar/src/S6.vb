@@ -71,7 +71,7 @@ Public Class S6
         Dim sLnkFil As String
         Dim sCopUn As String
         Dim sRegUn As String
-        Dim unFile As String
+        Dim statusText As String
         Dim instDir As String
         Try
             ' These are built-in status texts, each replaced by the language entry of the same key
@@ -104,8 +104,8 @@ Public Class S6
                         sRegUn = Information.value
                 End Select
             Next
-            ' unFile holds the status-text template for the current step.
-            unFile = copy
+            ' The template of the current step's status text.
+            statusText = copy
             ' instDir keeps the install folder for the first line of setup.cfg.
             instDir = instLoc
             'Copy files
@@ -137,7 +137,7 @@ Public Class S6
                     data = data + "copyFile," + sCopFil.source + "," + sCopFil.destination + vbNewLine
                     ' Files fill 0–80% of the bar, and each copy adds 80/count. With 3 files the
                     ' steps are 27, 53 and 80 once the Double is converted to Integer.
-                    BackgroundWorker1.ReportProgress((80 / files.Count) * i, unFile.Replace("%FILENAME%", Path.GetFileName(sCopFil.destination)).Replace("%FILEPARENT%", Path.GetDirectoryName(sCopFil.destination)))
+                    BackgroundWorker1.ReportProgress((80 / files.Count) * i, statusText.Replace("%FILENAME%", Path.GetFileName(sCopFil.destination)).Replace("%FILEPARENT%", Path.GetDirectoryName(sCopFil.destination)))
                 Next
             ElseIf sections.Count = 0 Then
                 Dim sCopFil2 As String
@@ -156,12 +156,12 @@ Public Class S6
                         If noiseLvl >= 1 Then MsgBox(textRep(copyExists.Replace("%FILEPATH%", ex.Message.Substring(ex.Message.IndexOf("'"), ex.Message.LastIndexOf("'") - ex.Message.IndexOf("'")))))
                     End Try
                     ' The total is recounted by scanning the folder again for every file copied.
-                    BackgroundWorker1.ReportProgress((80 / My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.CurrentDirectory + "\files", FileIO.SearchOption.SearchAllSubDirectories, "*").Count) * i, unFile.Replace("%FILENAME%", Path.GetFileName(sCop.destination)).Replace("%FILEPARENT%", Path.GetDirectoryName(sCop.destination)))
+                    BackgroundWorker1.ReportProgress((80 / My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.CurrentDirectory + "\files", FileIO.SearchOption.SearchAllSubDirectories, "*").Count) * i, statusText.Replace("%FILENAME%", Path.GetFileName(sCop.destination)).Replace("%FILEPARENT%", Path.GetDirectoryName(sCop.destination)))
                     data = data + "copyFile," + sCop.source + "," + sCop.destination + vbNewLine
                 Next
             End If
             'XXXXXXXXXXXXX------Registry Values------XXXXXXXXXXXXXX
-            unFile = sRegVal
+            statusText = sRegVal
             i = 0
             Dim sReg As reg
             For Each sReg In regList
@@ -181,7 +181,7 @@ Public Class S6
                 My.Computer.Registry.SetValue(sReg.key, sReg.valueName, sReg.value)
                 ' Registry values fill 80–90%. With 4 values the raw steps are 82.5, 85, 87.5 and
                 ' 90, and VB's round-half-to-even conversion turns them into 82, 85, 88 and 90.
-                BackgroundWorker1.ReportProgress((10 / regList.Count) * i + 80, unFile.Replace("%REGVALUENAME%", sReg.valueName).Replace("%REGVALUE%", sReg.value).Replace("%REGPARENT%", sReg.key))
+                BackgroundWorker1.ReportProgress((10 / regList.Count) * i + 80, statusText.Replace("%REGVALUENAME%", sReg.valueName).Replace("%REGVALUE%", sReg.value).Replace("%REGPARENT%", sReg.key))
             Next
             'Register Files
             Dim sRegFil As String
@@ -194,20 +194,20 @@ Public Class S6
                 BackgroundWorker1.ReportProgress((10 / Math.Max(regList.Count, 1)) * i + 80, "Registering file" + sRegFil)
             Next
             'XXXXXXXXXXXXX------Applications------XXXXXXXXXXXXXX
-            unFile = sRegApp
-            BackgroundWorker1.ReportProgress(90, unFile)
+            statusText = sRegApp
+            BackgroundWorker1.ReportProgress(90, statusText)
             'Register applications to path
             For Each sCopFil In files
                 If Path.GetExtension(sCopFil.destination) = ".exe" Then
                     Dim sAppPfn As String
-                    Dim sAppDir As String
+                    Dim sAppPath As String
                     sAppPfn = Path.GetFileName(sCopFil.destination)
-                    sAppDir = textRep(sCopFil.destination)
-                    My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" + sAppPfn, "", sAppDir)
+                    sAppPath = textRep(sCopFil.destination)
+                    My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" + sAppPfn, "", sAppPath)
                 End If
             Next
             'XXXXXXXXXXXXX------Create Links------XXXXXXXXXXXXX
-            unFile = sLnkFil
+            statusText = sLnkFil
             i = 0
             Dim sWshShell As IWshRuntimeLibrary.WshShell
 
@@ -238,10 +238,10 @@ Public Class S6
                 If My.Computer.FileSystem.DirectoryExists(Path.GetDirectoryName(sWAppLnk.FullName)) = False Then My.Computer.FileSystem.CreateDirectory(Path.GetDirectoryName(sWAppLnk.FullName))
                 sWAppLnk.Save()
                 'data
-                BackgroundWorker1.ReportProgress((10 / linkList.Count) * i + 90, unFile.Replace("%LINKNAME%", Path.GetFileNameWithoutExtension(sWAppLnk.FullName)).Replace("%LINKLOC%", sWAppLnk.TargetPath).Replace("%LINKDIR%", Path.GetDirectoryName(sWAppLnk.FullName)))
+                BackgroundWorker1.ReportProgress((10 / linkList.Count) * i + 90, statusText.Replace("%LINKNAME%", Path.GetFileNameWithoutExtension(sWAppLnk.FullName)).Replace("%LINKLOC%", sWAppLnk.TargetPath).Replace("%LINKDIR%", Path.GetDirectoryName(sWAppLnk.FullName)))
                 data = data + "link," + sWAppLnk.FullName + vbNewLine
             Next
-            'Independant Sections
+            'Independent sections
             Dim sect As section
             Dim j As Integer
             ' Unselected sections are skipped entirely. Each selected section repeats the main
@@ -249,7 +249,7 @@ Public Class S6
             ' every section.
             For Each sect In sections
                 i = 0
-                unFile = copy
+                statusText = copy
                 instDir = instLoc
                 Dim sCopFil2 As file
                 j = j + 1
@@ -273,11 +273,11 @@ Public Class S6
                             End Try
                             'data
                             data = data + "copyFile," + sCopFil2.source + "," + sCopFil2.destination + vbNewLine
-                            BackgroundWorker1.ReportProgress((80 / sect.files.Count) * i, unFile.Replace("%FILENAME%", Path.GetFileName(sCopFil2.destination)).Replace("%FILEPARENT%", Path.GetDirectoryName(sCopFil2.destination)))
+                            BackgroundWorker1.ReportProgress((80 / sect.files.Count) * i, statusText.Replace("%FILENAME%", Path.GetFileName(sCopFil2.destination)).Replace("%FILEPARENT%", Path.GetDirectoryName(sCopFil2.destination)))
                         Next
                     End If
                     'XXXXXXXXXXXXX------Registry Values------XXXXXXXXXXXXXX
-                    unFile = sRegVal
+                    statusText = sRegVal
                     i = 0
                     Dim sReg2 As reg
                     For Each sReg2 In sect.regList
@@ -297,7 +297,7 @@ Public Class S6
                         End Try
                         'Set registry value
                         My.Computer.Registry.SetValue(sReg2.key, sReg2.valueName, sReg2.value)
-                        BackgroundWorker1.ReportProgress((10 / sect.regList.Count) * i + 80, unFile.Replace("%REGVALUENAME%", sReg2.valueName).Replace("%REGVALUE%", sReg2.value).Replace("%REGPARENT%", sReg2.key))
+                        BackgroundWorker1.ReportProgress((10 / sect.regList.Count) * i + 80, statusText.Replace("%REGVALUENAME%", sReg2.valueName).Replace("%REGVALUE%", sReg2.value).Replace("%REGPARENT%", sReg2.key))
                     Next
                     'Register Files
                     Dim sRegFil2 As String
@@ -307,22 +307,22 @@ Public Class S6
                     Next
 
                     'XXXXXXXXXXXXX------Applications------XXXXXXXXXXXXXX
-                    unFile = sRegApp
-                    BackgroundWorker1.ReportProgress(90, unFile)
+                    statusText = sRegApp
+                    BackgroundWorker1.ReportProgress(90, statusText)
                     'Register applications to path
                     For Each sCopFil2 In sect.files
                         If Path.GetExtension(sCopFil2.destination) = ".exe" Then
                             Dim sAppPfn As String
-                            Dim sAppDir As String
+                            Dim sAppPath As String
                             sAppPfn = Path.GetFileName(sCopFil2.destination)
-                            sAppDir = textRep(sCopFil2.destination)
-                            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" + sAppPfn, "", sAppDir)
+                            sAppPath = textRep(sCopFil2.destination)
+                            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" + sAppPfn, "", sAppPath)
                             'data
-                            data = data + "reg,add,HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" + sAppPfn + ",," + sAppDir + vbNewLine
+                            data = data + "reg,add,HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\App Paths\" + sAppPfn + ",," + sAppPath + vbNewLine
                         End If
                     Next
                     'XXXXXXXXXXXXX------Create Links------XXXXXXXXXXXXX
-                    unFile = sLnkFil
+                    statusText = sLnkFil
                     i = 0
                     Dim WshShell As IWshRuntimeLibrary.WshShell
                     Dim WAppLnk As IWshRuntimeLibrary.WshShortcut
@@ -349,7 +349,7 @@ Public Class S6
                         If My.Computer.FileSystem.DirectoryExists(Path.GetDirectoryName(WAppLnk.FullName)) = False Then My.Computer.FileSystem.CreateDirectory(Path.GetDirectoryName(WAppLnk.FullName))
                         WAppLnk.Save()
                         'data
-                        BackgroundWorker1.ReportProgress((10 / sect.linkList.Count) * i + 90, unFile.Replace("%LINKNAME%", Path.GetFileNameWithoutExtension(WAppLnk.FullName)).Replace("%LINKLOC%", WAppLnk.TargetPath).Replace("%LINKDIR%", Path.GetDirectoryName(WAppLnk.FullName)))
+                        BackgroundWorker1.ReportProgress((10 / sect.linkList.Count) * i + 90, statusText.Replace("%LINKNAME%", Path.GetFileNameWithoutExtension(WAppLnk.FullName)).Replace("%LINKLOC%", WAppLnk.TargetPath).Replace("%LINKDIR%", Path.GetDirectoryName(WAppLnk.FullName)))
                         data = data + "link," + WAppLnk.FullName + vbNewLine
                     Next
                 End If
@@ -357,7 +357,7 @@ Public Class S6
             'Create uninstaller
 
             'Create directory
-            unFile = sCopUn
+            statusText = sCopUn
             Dim unDir As String
             ' The uninstaller folder is <SystemRoot>\Installer\<name>, for example
             ' C:\Windows\Installer\MyApp. Several "name" entries are joined together, and with
@@ -374,7 +374,7 @@ Public Class S6
             Try
                 ' unsetup.exe and readme.html are read relative to the current directory.
                 My.Computer.FileSystem.CopyFile("unsetup.exe", unDir + "\unsetup.exe")
-                BackgroundWorker1.ReportProgress(100, unFile)
+                BackgroundWorker1.ReportProgress(100, statusText)
             Catch ex As FileNotFoundException
                 If noiseLvl >= 1 Then MsgBox(textRep(copyNotFound.Replace("%FILEPATH%", ex.FileName)))
             Catch ex As IOException
@@ -382,8 +382,8 @@ Public Class S6
             End Try
 
             'Register information into registry
-            unFile = sRegUn
-            BackgroundWorker1.ReportProgress(100, unFile)
+            statusText = sRegUn
+            BackgroundWorker1.ReportProgress(100, statusText)
             Dim unInfo As String
             ' Windows lists installed programs from keys under this Uninstall path. The key is the
             ' product name, so products with the same name share one entry.
@@ -397,24 +397,24 @@ Public Class S6
             My.Computer.Registry.SetValue(unInfo, "UninstallString", unDir + "\unsetup.exe")
             My.Computer.Registry.SetValue(unInfo, "QuietUninstallString", unDir + "\unsetup.exe /q")
             ' The date uses the current culture's short format.
-            My.Computer.Registry.SetValue(unInfo, "InstallDate", DateTime.Today.ToShortDateString.ToString)
-            Dim unIRfN As String
+            My.Computer.Registry.SetValue(unInfo, "InstallDate", DateTime.Today.ToShortDateString)
+            Dim valueName As String
             For Each Information In infoTable
-                unIRfN = ""
+                valueName = ""
                 Select Case Information.name
                     Case "name"
-                        unIRfN = "DisplayName"
+                        valueName = "DisplayName"
                     ' Both keys write Comments, so a later entry overwrites an earlier one.
                     Case "description", "comments"
-                        unIRfN = "Comments"
+                        valueName = "Comments"
                     Case "version"
-                        unIRfN = "DisplayVersion"
+                        valueName = "DisplayVersion"
                     Case "author"
-                        unIRfN = "Publisher"
+                        valueName = "Publisher"
                     Case "icon"
-                        unIRfN = "DisplayIcon"
+                        valueName = "DisplayIcon"
                     Case "readme"
-                        unIRfN = "Readme"
+                        valueName = "Readme"
                         Information.value = textRep(Information.value)
                         Try
 
@@ -429,22 +429,22 @@ Public Class S6
                         'data
                         data = data + "copyFile," + My.Computer.FileSystem.CurrentDirectory + "\readme.html," + Information.value
                     Case "website"
-                        unIRfN = "URLInfoAbout"
+                        valueName = "URLInfoAbout"
                 End Select
-                If Not unIRfN = "" Then
+                If Not valueName = "" Then
                     Information.value = textRep(Information.value)
-                    My.Computer.Registry.SetValue(unInfo, unIRfN, Information.value)
+                    My.Computer.Registry.SetValue(unInfo, valueName, Information.value)
                 End If
             Next
             'Create setup.cfg file
-            Dim sCFW As StreamWriter
+            Dim cfgWriter As StreamWriter
             ' setup.cfg begins with the install folder and the program group, followed by the
             ' change log. An existing file is overwritten.
-            sCFW = New StreamWriter(unDir + "\setup.cfg")
-            sCFW.WriteLine("sDir = " + instDir)
-            sCFW.WriteLine("shDir = " + shDir)
-            sCFW.Write(data)
-            sCFW.Close()
+            cfgWriter = New StreamWriter(unDir + "\setup.cfg")
+            cfgWriter.WriteLine("sDir = " + instDir)
+            cfgWriter.WriteLine("shDir = " + shDir)
+            cfgWriter.Write(data)
+            cfgWriter.Close()
         Catch ex As Exception
             If noiseLvl >= 1 Then MessageBox.Show(ex.Message)
             failed = True
@@ -465,9 +465,8 @@ Public Class S6
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' In debug mode the full change log is shown, and setup waits until that dialog closes.
         If dbgBln Then
-            Dim result As String = e.Result
             Dim dbgForm As Debug = New Debug()
-            dbgForm.TextBox1.Text = result
+            dbgForm.TextBox1.Text = e.Result
             dbgForm.ShowDialog()
         End If
         'Check settings
