@@ -196,7 +196,6 @@ Public Class Main
                             x += 1
                             Dim fileName As String = Path.GetFileName(filePath)
                             log &= dateStr() & "Removing App Paths entry for " & fileName & vbCrLf
-                            Dim exePath As String = filePath
                             My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\" & fileName, True).DeleteValue("", False)
                             My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\", True).DeleteSubKey(fileName, False)
                             BackgroundWorker1.ReportProgress(((10 / fileList.Count * x) + 80), progText)
@@ -214,7 +213,6 @@ Public Class Main
                         x += 1
                         Dim fileName As String = Path.GetFileName(file)
                         log &= dateStr() & "Removing App Paths entry for " & fileName & vbCrLf
-                        Dim exePath As String = file
                         My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\" & fileName, True).DeleteValue("", False)
                         My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\", True).DeleteSubKey(fileName, False)
                         BackgroundWorker1.ReportProgress(((10 / My.Computer.FileSystem.GetFiles(sDirStr, FileIO.SearchOption.SearchAllSubDirectories, "*.exe").Count * x) + 80), progText)
@@ -433,7 +431,7 @@ Public Class Main
         End Try
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim appDir As String = My.Application.Info.DirectoryPath
         ' The last part of the uninstaller's folder path becomes progName. For example,
         ' "C:\Program Files\Foo" gives "Foo", which is shown to the user and names the uninstall
@@ -477,14 +475,12 @@ Public Class Main
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        Dim BVAR_err As Boolean = True
         Me.Hide()
         If noiseLvl >= 1 Then
             Select Case err
                 Case False
                     MsgBox("Uninstallation completed successfully.", MsgBoxStyle.Information, "Gibraltar Unsetup")
-                ' BVAR_err is True, so this case matches when the worker did not clear err.
-                Case BVAR_err
+                Case True
                     MsgBox("Uninstallation did not complete successfully. Some components may be left behind.", MsgBoxStyle.Information, "Gibraltar Unsetup")
             End Select
         End If
